@@ -13,6 +13,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class passwords_shared_processaccessrequest_aspx
         Inherits Global.passwords_shared_processaccessrequest
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' These three fields are Shared, so they hold one copy per application domain. The first
