@@ -17,13 +17,13 @@ CREATE TABLE Passwords (
     Title TEXT NOT NULL,
     Description TEXT
 );
--- PasswordID 0 asks for the whole Password List. Permissions: V (View), M (Modify), A (Administrator).
+-- PasswordID 0 asks for the whole Password List. Permissions: V (View), M (Modify), A (Administrator), or none chosen.
 CREATE TABLE AccessRequests (
     AccessRequestID INTEGER PRIMARY KEY,
     UserID TEXT NOT NULL REFERENCES Users,
     PasswordListID INTEGER NOT NULL REFERENCES PasswordLists,
     PasswordID INTEGER NOT NULL DEFAULT 0,
-    Permissions TEXT NOT NULL,
+    Permissions TEXT,
     AccessCommencesAt DATETIME,
     AccessExpiresAt DATETIME,
     Reason TEXT,
