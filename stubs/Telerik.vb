@@ -85,6 +85,7 @@ Namespace Telerik.Web.UI
         Inherits Collection(Of RadTab)
     End Class
 
+    ' Renders its tabs as spans; the one at SelectedIndex has the class "selected".
     Public Class RadTabStrip
         Inherits WebControl
 
@@ -100,9 +101,10 @@ Namespace Telerik.Web.UI
         Public Property CausesValidation As Boolean
 
         Protected Overrides Sub RenderContents(writer As HtmlTextWriter)
-            For Each tab As RadTab In Tabs
+            For index As Integer = 0 To Tabs.Count - 1
+                If index = SelectedIndex Then writer.AddAttribute(HtmlTextWriterAttribute.Class, "selected")
                 writer.RenderBeginTag(HtmlTextWriterTag.Span)
-                writer.WriteEncodedText(tab.Text)
+                writer.WriteEncodedText(Tabs(index).Text)
                 writer.RenderEndTag()
             Next
         End Sub

@@ -49,7 +49,7 @@
                         Below are the user's access request details. Please modify, approve or deny as appropriate.
                         <br /><br />
 
-                        <telerik:RadTabStrip ID="RadTabStrip1" runat="server" Orientation="HorizontalTop" SelectedIndex="1" MultiPageID="RadMultiPage1" Skin="Metro" Width="630px" CausesValidation="false">
+                        <telerik:RadTabStrip ID="RadTabStrip1" runat="server" Orientation="HorizontalTop" SelectedIndex="0" MultiPageID="RadMultiPage1" Skin="Metro" Width="630px" CausesValidation="false">
                             <Tabs>
                                 <telerik:RadTab runat="server" Text="Access Request Settings"></telerik:RadTab>
                             </Tabs>

@@ -430,7 +430,7 @@ Namespace ASP
             __ctrl.ApplyStyleSheetSkin(Me)
             __ctrl.ID = "RadTabStrip1"
             __ctrl.Orientation = Telerik.Web.UI.TabStripOrientation.HorizontalTop
-            __ctrl.SelectedIndex = 1
+            __ctrl.SelectedIndex = 0
             __ctrl.MultiPageID = "RadMultiPage1"
             __ctrl.Skin = "Metro"
             __ctrl.CausesValidation = False
