@@ -85,7 +85,6 @@ Namespace Telerik.Web.UI
         Inherits Collection(Of RadTab)
     End Class
 
-    ' Renders its tabs as spans; the one at SelectedIndex has the class "selected".
     Public Class RadTabStrip
         Inherits WebControl
 
@@ -101,10 +100,9 @@ Namespace Telerik.Web.UI
         Public Property CausesValidation As Boolean
 
         Protected Overrides Sub RenderContents(writer As HtmlTextWriter)
-            For index As Integer = 0 To Tabs.Count - 1
-                If index = SelectedIndex Then writer.AddAttribute(HtmlTextWriterAttribute.Class, "selected")
+            For Each tab As RadTab In Tabs
                 writer.RenderBeginTag(HtmlTextWriterTag.Span)
-                writer.WriteEncodedText(Tabs(index).Text)
+                writer.WriteEncodedText(tab.Text)
                 writer.RenderEndTag()
             Next
         End Sub

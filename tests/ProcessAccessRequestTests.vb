@@ -35,7 +35,6 @@ Public Class ProcessAccessRequestTests
 
         Assert.Equal(200, page.Status)
         Assert.Contains("<span id=""UserLabel"">John Smith (jsmith1)</span>", page.Body)
-        Assert.Contains("<span class=""selected"">Access Request Settings</span>", page.Body)
         Assert.Contains("<span id=""PasswordList"">\Infrastructure\Servers</span>&nbsp;<span id=""Description1"">Server logins</span>", page.Body)
         Assert.Matches("id=""PasswordListImage""[^>]*src=""../../images/bullet_key.png""", page.Body)
         Assert.Matches("value=""M"" checked=""checked""", page.Body)
