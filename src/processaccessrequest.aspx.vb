@@ -39,7 +39,7 @@ Partial Class passwords_shared_processaccessrequest
         dt = Passwordstate.PasswordList.QueryPendingAccessRequest(Session("AccessRequestID"))
 
         If dt.Rows.Count = 0 Then
-            System.Web.HttpContext.Current.Session("FunctionCall") = "Page = " + Page.Request.Url.AbsolutePath + ", Method = " + System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString
+            System.Web.HttpContext.Current.Session("FunctionCall") = "Page = " + Page.Request.Url.AbsolutePath + ", Method = " + System.Reflection.MethodInfo.GetCurrentMethod.Name
             ' With endResponse False no ThreadAbortException is raised, and Page_Load carries on
             ' after PopulateFields returns.
             Response.Redirect("/error/recordnotfound.aspx", False)
@@ -82,11 +82,11 @@ Partial Class passwords_shared_processaccessrequest
 
                 ' A database null gives an empty string here, which leaves the picker blank.
                 If dr.Item("AccessCommencesAt").ToString() <> "" Then
-                    CType(AccessCommencesAt, RadDatePicker).DbSelectedDate = dr.Item("AccessCommencesAt")
+                    AccessCommencesAt.DbSelectedDate = dr.Item("AccessCommencesAt")
                 End If
 
                 If dr.Item("AccessExpiresAt").ToString() <> "" Then
-                    CType(AccessExpiresAt, RadDatePicker).DbSelectedDate = dr.Item("AccessExpiresAt")
+                    AccessExpiresAt.DbSelectedDate = dr.Item("AccessExpiresAt")
                 End If
 
                 If dr.Item("TimeBasedAccessRequired").ToString() = "True" Then
@@ -125,7 +125,7 @@ Partial Class passwords_shared_processaccessrequest
         Dim PassIt As Boolean = True
 
         ' Both checks always run, so one click can raise both alerts.
-        If Session("RA_TimeBasedAccessRequired") = "True" And CType(AccessExpiresAt, RadDatePicker).DbSelectedDate Is Nothing Then
+        If Session("RA_TimeBasedAccessRequired") = "True" And AccessExpiresAt.DbSelectedDate Is Nothing Then
             PassIt = False
             RadAjaxManager1.Alert("You must specify an Expiration Date before proceeding.")
         End If
@@ -153,7 +153,7 @@ Partial Class passwords_shared_processaccessrequest
 
             ' A popup is shown instead of a redirect, so the approver sees why nothing changed.
             Dim strJS As String = "displayPopupMessage('It appears the Access Request has just been processed by somebody else.');"
-            ScriptManager.RegisterStartupScript(Me, Me.GetType(), "runJavaScript", strJS.ToString(), True)
+            ScriptManager.RegisterStartupScript(Me, Me.GetType(), "runJavaScript", strJS, True)
         Else
             For Each dr As DataRow In dt.Rows
 
@@ -176,7 +176,7 @@ Partial Class passwords_shared_processaccessrequest
                 ' Saves the approver's edited access type, dates and reset flag onto the request
                 ' before the count changes, so later approvers and any deferred grant use these
                 ' values.
-                Passwordstate.PasswordList.UpdateRequestAccessFieldModifiedApprover(Session("AccessRequestID"), dr.Item("PasswordListID").ToString(), dr.Item("PasswordID").ToString(), dr.Item("UserID").ToString(), AccessType, CType(AccessCommencesAt, RadDatePicker).DbSelectedDate, CType(AccessExpiresAt, RadDatePicker).DbSelectedDate, ResetPasswordAccessExpires.Checked)
+                Passwordstate.PasswordList.UpdateRequestAccessFieldModifiedApprover(Session("AccessRequestID"), dr.Item("PasswordListID").ToString(), dr.Item("PasswordID").ToString(), dr.Item("UserID").ToString(), AccessType, AccessCommencesAt.DbSelectedDate, AccessExpiresAt.DbSelectedDate, ResetPasswordAccessExpires.Checked)
 
                 ' This approver's approval counts only while the stored count is short of
                 ' NoApprovers. The local count is bumped to match, so the same row can be tested
@@ -201,15 +201,15 @@ Partial Class passwords_shared_processaccessrequest
                 If dr.Item("NoApprovers").ToString() = ApprovalCount.ToString() Then
 
                     ' First if there is no password, then we are updating the list permissions, otherwise we are updating password permissions
-                    If CType(AccessCommencesAt, RadDatePicker).DbSelectedDate Is Nothing Then
+                    If AccessCommencesAt.DbSelectedDate Is Nothing Then
 
                         If dr.Item("PasswordID").ToString() = "0" Then
                             ' Permissions are modified only when the list grant reports success.
-                            If Passwordstate.PasswordList.GrantListAccess("User Account", dr.Item("UserID").ToString(), dr.Item("PasswordListID").ToString(), dr.Item("PasswordList").ToString(), "", AccessType, CType(AccessExpiresAt, RadDatePicker).DbSelectedDate, dr.Item("Reason").ToString(), Session("MobileAccessPermissionsDefault")) = True Then
+                            If Passwordstate.PasswordList.GrantListAccess("User Account", dr.Item("UserID").ToString(), dr.Item("PasswordListID").ToString(), dr.Item("PasswordList").ToString(), "", AccessType, AccessExpiresAt.DbSelectedDate, dr.Item("Reason").ToString(), Session("MobileAccessPermissionsDefault")) = True Then
                                 Passwordstate.PasswordList.ModifyListPermissionsAccessRequest(dr.Item("UserID").ToString(), dr.Item("PasswordListID").ToString(), dr.Item("PasswordList").ToString(), AccessType, Session("MobileAccessPermissionsDefault"))
                             End If
                         Else
-                            If Password.GrantPasswordAccess("User Account", dr.Item("UserID").ToString(), dr.Item("PasswordListID").ToString(), dr.Item("PasswordID").ToString(), dr.Item("Title").ToString(), dr.Item("PasswordList").ToString(), "", AccessType, CType(AccessExpiresAt, RadDatePicker).DbSelectedDate, False, dr.Item("Reason").ToString(), False, ResetPasswordAccessExpires.Checked) = True Then
+                            If Password.GrantPasswordAccess("User Account", dr.Item("UserID").ToString(), dr.Item("PasswordListID").ToString(), dr.Item("PasswordID").ToString(), dr.Item("Title").ToString(), dr.Item("PasswordList").ToString(), "", AccessType, AccessExpiresAt.DbSelectedDate, False, dr.Item("Reason").ToString(), False, ResetPasswordAccessExpires.Checked) = True Then
                             End If
                         End If
 
