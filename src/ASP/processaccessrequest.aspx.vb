@@ -713,8 +713,8 @@ Namespace ASP
         End Sub
 
         ''' <summary>
-        ''' The cast to RadDatePicker reaches the DateInput that formats and parses the typed value.
-        ''' The picker's value stays empty when the field is left blank.
+        ''' The DateInput formats and parses the typed value. The picker's value stays empty when
+        ''' the field is left blank.
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControlAccessCommencesAt() As Telerik.Web.UI.RadDateTimePicker
@@ -724,7 +724,7 @@ Namespace ASP
             __ctrl.ID = "AccessCommencesAt"
             __ctrl.Width = New Unit(200.0R, UnitType.Pixel)
             __ctrl.Skin = "Metro"
-            Me.__BuildControl__control42(DirectCast(__ctrl, Telerik.Web.UI.RadDatePicker).DateInput)
+            Me.__BuildControl__control42(__ctrl.DateInput)
             Me.__PageInspector_SetTraceData(New Object() {__ctrl, Nothing, 7374, 335, False})
             Return __ctrl
         End Function
@@ -754,7 +754,7 @@ Namespace ASP
             __ctrl.ID = "AccessExpiresAt"
             __ctrl.Width = New Unit(200.0R, UnitType.Pixel)
             __ctrl.Skin = "Metro"
-            Me.__BuildControl__control44(DirectCast(__ctrl, Telerik.Web.UI.RadDatePicker).DateInput)
+            Me.__BuildControl__control44(__ctrl.DateInput)
             Me.__PageInspector_SetTraceData(New Object() {__ctrl, Nothing, 8144, 333, False})
             Return __ctrl
         End Function
@@ -1123,10 +1123,8 @@ Namespace ASP
             Dim __parser As IParserAccessor
             ' Width and height are both 100%, so the panel fills its container. "overflow: auto"
             ' then scrolls content that doesn't fit.
-            Dim size As Unit = New Unit(100.0R, UnitType.Percentage)
-            __ctrl.Width = size
-            size = New Unit(100.0R, UnitType.Percentage)
-            __ctrl.Height = size
+            __ctrl.Width = New Unit(100.0R, UnitType.Percentage)
+            __ctrl.Height = New Unit(100.0R, UnitType.Percentage)
             __ctrl.CssClass = "mainPanel"
             DirectCast(__ctrl, IAttributeAccessor).SetAttribute("Style", "overflow: auto;")
             containerStart = Me.__BuildControl__control20()
