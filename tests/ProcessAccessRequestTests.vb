@@ -1,4 +1,4 @@
-' The page's jobs (../shared/SCOPE.md), driven through the running program as a browser drives them.
+' The page's jobs, driven through the running program as a browser drives them.
 Public Class ProcessAccessRequestTests
     Implements IClassFixture(Of Site)
 
